@@ -48,6 +48,9 @@ Public Class FormTests
                            End Sub
         t.Start()
         open()
+        Dim opened As Boolean = Not t.Enabled
+        t.Dispose()
+        Assert.True(opened, "no modal form opened")
         If failure IsNot Nothing Then Throw failure
     End Sub
 
