@@ -58,12 +58,12 @@ Public Class InputPwd
             End If
         Next ctrl
 
-        ' Fits the width to the translated label plus 9 px each side: 9 + 230 + 9 = 248 at
+        ' Fits the width to the translated label plus BS (9 px) each side: 9 + 230 + 9 = 248 at
         ' designer size.
-        Me.ClientSize = New Size(l.Left + l.Width + 9, Me.ClientSize.Height)
+        Me.ClientSize = New Size(l.Left + l.Width + BS, Me.ClientSize.Height)
         tb.Width = l.Width
-        bCancel.Left = Me.ClientSize.Width - 9 - bCancel.Width
-        bOK.Left = bCancel.Left - 9 - bOK.Width
+        bCancel.Left = Me.ClientSize.Width - BS - bCancel.Width
+        bOK.Left = bCancel.Left - BS - bOK.Width
     End Sub
 
     Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
